@@ -260,8 +260,8 @@ Public Class frmCanRec
 
 
     ''' <summary>
-    ''' Finds the index range of gMsg that falls within the picked date and time span, then asks for
-    ''' a save file.
+    ''' Finds the index range of gMsg that falls within the picked date and time span, asks for a
+    ''' save file, then writes that range through frmSaveAs.
     ''' </summary>
     Private Sub btnSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveAs.Click
         Dim i As Long
@@ -324,6 +324,9 @@ Public Class frmCanRec
         ElseIf Me.rdbTXT_2.Checked Then
             WriteMsg("txt_2")
         End If
+        frmSaveAs.sFileName = frmImport.sFileName
+        frmSaveAs.fType = frmImport.fType
+        frmSaveAs.ShowDialog()
 
 
     End Sub

@@ -131,7 +131,7 @@ Public Class frmImport
 
             Next
 
-            If i > l \ 16 Then
+            If i >= l \ 16 Then
                 Return "File data format error=02!"
             End If
         End If

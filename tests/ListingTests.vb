@@ -1,0 +1,30 @@
+Imports System.IO
+
+Public Class ListingTests
+    Private ReadOnly form As New frmCanRec
+    Private ReadOnly rows As ListView.ListViewItemCollection = PrivateControl(form, "lvDirect").Items
+
+    Public Sub New()
+        Dim folder As String = NewFolder()
+        File.WriteAllBytes(Path.Combine(folder, "a.dat"), New Byte(1023) {})
+        File.WriteAllBytes(Path.Combine(folder, "b.dat"), New Byte(3199) {})
+        File.WriteAllBytes(Path.Combine(folder, "small.dat"), New Byte(999) {})
+        File.WriteAllBytes(Path.Combine(folder, "other.txt"), New Byte(2047) {})
+        form.GetFileInfos(folder)
+    End Sub
+
+    <Fact>
+    Sub ListsDatFilesOfOneKilobyteOrMore()
+        Dim listed = rows.Cast(Of ListViewItem)().OrderBy(Function(r) r.Text).Select(Function(r) String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(4).Select(Function(s) Path.GetFileName(s.Text))))
+        Assert.Equal({"a.dat|1KB|a.dat|64", "b.dat|3KB|b.dat|200"}, listed)
+        Assert.True(Path.IsPathRooted(rows(0).SubItems(2).Text))
+    End Sub
+
+    <Fact>
+    Sub SelectAllThenNone()
+        CallPrivate(form, "btnChkAll_Click", Nothing, EventArgs.Empty)
+        Assert.All(rows.Cast(Of ListViewItem)(), Sub(r) Assert.True(r.Checked))
+        CallPrivate(form, "btnChkNo_Click", Nothing, EventArgs.Empty)
+        Assert.All(rows.Cast(Of ListViewItem)(), Sub(r) Assert.False(r.Checked))
+    End Sub
+End Class
