@@ -3,9 +3,9 @@ Imports System.IO
 Public Class ListingTests
     Private ReadOnly form As New frmCanRec
     Private ReadOnly rows As ListView.ListViewItemCollection = PrivateControl(form, "lvDirect").Items
+    Private ReadOnly folder As String = NewFolder()
 
     Public Sub New()
-        Dim folder As String = NewFolder()
         File.WriteAllBytes(Path.Combine(folder, "a.dat"), New Byte(1023) {})
         File.WriteAllBytes(Path.Combine(folder, "b.dat"), New Byte(3199) {})
         File.WriteAllBytes(Path.Combine(folder, "small.dat"), New Byte(999) {})
@@ -15,9 +15,8 @@ Public Class ListingTests
 
     <Fact>
     Sub ListsDatFilesOfOneKilobyteOrMore()
-        Dim listed = rows.Cast(Of ListViewItem)().OrderBy(Function(r) r.Text).Select(Function(r) String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(4).Select(Function(s) Path.GetFileName(s.Text))))
-        Assert.Equal({"a.dat|1KB|a.dat|64", "b.dat|3KB|b.dat|200"}, listed)
-        Assert.True(Path.IsPathRooted(rows(0).SubItems(2).Text))
+        Dim listed = rows.Cast(Of ListViewItem)().OrderBy(Function(r) r.Text).Select(Function(r) String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(4).Select(Function(s) s.Text)))
+        Assert.Equal({"a.dat|1KB|" & Path.Combine(folder, "a.dat") & "|64", "b.dat|3KB|" & Path.Combine(folder, "b.dat") & "|200"}, listed)
     End Sub
 
     <Fact>
