@@ -300,8 +300,8 @@ Public Class frmCanRec
                     labProTime.Text = ((i * 100) \ gMsgTotalLen).ToString() + "%"
                     ProgressBar1.Value() = i * 100 \ gMsgTotalLen
                     ' "\" binds tighter than Mod, so this is i Mod (gMsgTotalLen \ 100). With 1000
-                    ' messages the label refreshes when i Mod 10 = 1.
-                    If (i Mod (gMsgTotalLen) \ 100) = 1 Then
+                    ' messages the label refreshes when i Mod 10 = 0.
+                    If (i Mod (gMsgTotalLen) \ 100) = 0 Then
                         If gMsgEndIndex - gMsgStartIndex > 0 Then
                             labTotal.Text() = (gMsgEndIndex - gMsgStartIndex).ToString()
                         End If

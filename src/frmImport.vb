@@ -132,6 +132,7 @@ Public Class frmImport
             Next
 
             If i >= l \ 16 Then
+                fs.Close()
                 Return "File data format error=02!"
             End If
         End If
@@ -207,7 +208,7 @@ Public Class frmImport
 
                 ' DoEvents runs about once per 1%, such as every 100 messages out of 10000. The
                 ' guard keeps Mod from dividing by zero when the total is under 100.
-                If gImportTotalLen \ 100 > 0 AndAlso gMsgTotalLen Mod (gImportTotalLen \ 100) = 1 Then
+                If gImportTotalLen \ 100 > 0 AndAlso gMsgTotalLen Mod (gImportTotalLen \ 100) = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                 End If
 
@@ -215,6 +216,7 @@ Public Class frmImport
 
             ' pBreak can only turn true while DoEvents lets the Cancel click run.
             If pBreak Then
+                fs.Close()
                 Return "Cancel"
             End If
         Next
@@ -333,21 +335,18 @@ Public Class frmImport
                 stime += Space(10 - i.ToString("00000000").Length) + i.ToString("00000000")
                 Dim tmpStr As String = ""
 
-                ' Seconds and milliseconds are each subtracted on their own and written as 000
-                ' when not larger. For example, 5.900 followed by 6.100 gives 001.000.
-                If gMsg(i).mTimeStamp.mSecond > oldTime.mSecond Then
-                    tmpStr += String.Format("{0:D3}", gMsg(i).mTimeStamp.mSecond - oldTime.mSecond)
-                Else
-                    tmpStr += "000"
+                ' The gap since the previous message, in tenths of a millisecond as GetTime reads
+                ' mMsecond, written as seconds, milliseconds and microseconds; a smaller second
+                ' wraps the minute. For example, 5.9000 followed by 6.1000 gives 000.200.000.
+                Dim d As Integer = (CInt(gMsg(i).mTimeStamp.mSecond) - oldTime.mSecond) * 10000 + gMsg(i).mTimeStamp.mMsecond - oldTime.mMsecond
+                If d < 0 Then
+                    d += 600000
                 End If
+                tmpStr += String.Format("{0:D3}", d \ 10000)
                 tmpStr += "."
-                If gMsg(i).mTimeStamp.mMsecond > oldTime.mMsecond Then
-                    tmpStr += String.Format("{0:D3}", gMsg(i).mTimeStamp.mMsecond - oldTime.mMsecond)
-                Else
-                    tmpStr += "000"
-                End If
+                tmpStr += String.Format("{0:D3}", (d Mod 10000) \ 10)
 
-                tmpStr += ".000"
+                tmpStr += String.Format(".{0:D3}", (d Mod 10) * 100)
 
                 ' oldTime is a field, so the previous stamp carries over between messages, files
                 ' and calls.
@@ -428,7 +427,7 @@ Public Class frmImport
 
             ' This also limits DoEvents to about once per 1% of the messages in this file.
             If gMsgEndIndex \ 100 > 0 Then
-                If i Mod (gMsgEndIndex \ 100) = 1 Then
+                If i Mod (gMsgEndIndex \ 100) = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                 End If
             End If
@@ -471,9 +470,8 @@ Public Class frmImport
             stime += "D5,"
             stime += "D6,"
             stime += "D7,"
-
+            stime += vbCrLf
         End If
-        stime += vbCrLf
 
 
         arlData = New ArrayList
@@ -486,6 +484,7 @@ Public Class frmImport
         End If
 
         If gMsgTotalLen <= 0 Then
+            file.Close()
             Return "no data to save"
         End If
 
@@ -532,7 +531,7 @@ Public Class frmImport
             End If
 
             If gMsgEndIndex > 100 Then
-                If i Mod (gMsgEndIndex \ 100) = 1 Then
+                If i Mod (gMsgEndIndex \ 100) = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                 End If
             End If

@@ -123,7 +123,7 @@ Public Class frmSaveAs
                 ' Yields to the UI on every record for small sets, otherwise about once per
                 ' hundredth of gMsgTotalLen; the short-circuit keeps the divisor from reaching
                 ' zero.
-                If gMsgTotalLen < 100 OrElse i Mod ((gMsgTotalLen) \ 100) = 1 Then
+                If gMsgTotalLen < 100 OrElse i Mod ((gMsgTotalLen) \ 100) = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                 End If
                 If _Break Then
@@ -201,7 +201,7 @@ Public Class frmSaveAs
                     ProgressBar1.Value = (i - gMsgStartIndex) * 100 \ (gMsgEndIndex - gMsgStartIndex)
                 End If
 
-                If gMsgTotalLen < 100 OrElse i Mod ((gMsgTotalLen) \ 100) = 1 Then
+                If gMsgTotalLen < 100 OrElse i Mod ((gMsgTotalLen) \ 100) = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                 End If
                 If _Break Then
@@ -263,7 +263,7 @@ Public Class frmSaveAs
                     Me.labProcess.Text = ((i - gMsgStartIndex) * 100 \ (gMsgEndIndex - gMsgStartIndex)).ToString() & "%"
                     ProgressBar1.Value = (i - gMsgStartIndex) * 100 \ (gMsgEndIndex - gMsgStartIndex)
                 End If
-                If gMsgTotalLen < 100 OrElse i Mod ((gMsgTotalLen) \ 100) = 1 Then
+                If gMsgTotalLen < 100 OrElse i Mod ((gMsgTotalLen) \ 100) = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                 End If
                 If _Break Then

@@ -13,7 +13,7 @@ Public Class ExportTests
                 Header(2026, 3, 4, 5, 6, 7),
                 Data(1234, 0, &H13, &H201, &HAA, &HBB, &HCC)}),
             WriteDat(Path.Combine(folder, "b.dat"), {
-                Header(2026, 3, 4, 5, 6, 8),
+                Header(2026, 3, 4, 5, 7, 0),
                 Data(10, 3, &H8, &H7FF, &HFF, 0, 0, 0, 0, 0, 0, &H11)})}
     End Function
 
@@ -26,11 +26,11 @@ Public Class ExportTests
             "Date Time                Chanel   ID(HEX)   Type Format Len  Data",
             "2026-03-04 05:06:06 050.0   1      12345    0     1     8    01 02 03 04 05 06 07 08 ",
             "2026-03-04 05:06:07 123.4   0        201    1     0     3    AA BB CC 00 00 00 00 00 ",
-            "2026-03-04 05:06:08 001.0   3        7FF    0     0     8    FF 00 00 00 00 00 00 11 ",
+            "2026-03-04 05:07:00 001.0   3        7FF    0     0     8    FF 00 00 00 00 00 00 11 ",
             ""}, File.ReadAllText(target).Split({vbCrLf}, StringSplitOptions.None))
         Assert.Equal(3, gMsgTotalLen)
         Assert.Equal("2026-03-04 05:06:06 050.0", f.firstStampStr)
-        Assert.Equal("2026-03-04 05:06:08 001.0", f.endStampStr)
+        Assert.Equal("2026-03-04 05:07:00 001.0", f.endStampStr)
     End Sub
 
     <Fact>
@@ -38,15 +38,11 @@ Public Class ExportTests
         Dim target As String = Path.Combine(folder, "out.csv")
         Export("csv", False, target, TwoFiles())
 
-        ' The appended file starts on the line that ends the header in a new file, so it leaves
-        ' one empty line.
-
         Assert.Equal({
             "Date Time,Chanel,ID(HEX),Type,Format ,Len,D0,D1,D2,D3,D4,D5,D6,D7,",
             "2026-03-04 05:06:06 050.0,1,12345,0,1,8,    01 ,02 ,03 ,04 ,05 ,06 ,07 ,08 ,",
             "2026-03-04 05:06:07 123.4,0,201,1,0,3,    AA ,BB ,CC ,00 ,00 ,00 ,00 ,00 ,",
-            "",
-            "2026-03-04 05:06:08 001.0,3,7FF,0,0,8,    FF ,00 ,00 ,00 ,00 ,00 ,00 ,11 ,",
+            "2026-03-04 05:07:00 001.0,3,7FF,0,0,8,    FF ,00 ,00 ,00 ,00 ,00 ,00 ,11 ,",
             ""}, File.ReadAllText(target).Split({vbCrLf}, StringSplitOptions.None))
     End Sub
 
@@ -57,9 +53,9 @@ Public Class ExportTests
 
         Assert.Equal({
             "     index           time           Name             ID        Type      Format  Len      Data",
-            "  00000000         006.500.000            REC          12345        DATA    EXTENDED    8      01 02 03 04 05 06 07 08 ",
-            "  00000001         001.734.000            REC            201         RTR    STANDARD    3      AA BB CC 00 00 00 00 00 ",
-            "  00000000         001.000.000            REC            7FF        DATA    STANDARD    8      FF 00 00 00 00 00 00 11 ",
+            "  00000000         006.050.000            REC          12345        DATA    EXTENDED    8      01 02 03 04 05 06 07 08 ",
+            "  00000001         001.073.400            REC            201         RTR    STANDARD    3      AA BB CC 00 00 00 00 00 ",
+            "  00000000         052.877.600            REC            7FF        DATA    STANDARD    8      FF 00 00 00 00 00 00 11 ",
             ""}, File.ReadAllText(target).Split({vbCrLf}, StringSplitOptions.None))
     End Sub
 
