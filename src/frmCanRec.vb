@@ -121,7 +121,6 @@ Public Class frmCanRec
 
     Dim fileinfo(10) As String
     Public Sub GetFileInfos(ByVal path As String)
-        Dim itemInfo(10) As String
         Dim mystr As String
         Dim Size As String
         Dim allPath As String
@@ -130,7 +129,7 @@ Public Class frmCanRec
         filePath = Directory.GetFiles(path, "*.dat")
 
         For i As Integer = 0 To filePath.Length - 1
-            allPath = filePath(i).ToString
+            allPath = filePath(i)
             fi = New System.IO.FileInfo(allPath)
             ' Whole kilobytes by integer division, so any file under 1024 bytes becomes "0KB" and
             ' is left out of the list below.
@@ -170,7 +169,6 @@ Public Class frmCanRec
     ''' chosen path is stored only when the user confirms.
     ''' </summary>
     Public Function WriteMsg(ByVal mType As String) As String
-        Dim mHeadStr As String = ""
 
         Select Case mType
             Case "txt"

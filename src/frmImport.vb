@@ -79,7 +79,6 @@ Public Class frmImport
     ''' 3 in byte 2.
     ''' </summary>
     Public Function ReadMsg(ByVal fileName As String) As String
-        Dim iOffset As Integer = 0
         Dim buff(16) As Byte
         Dim fs As IO.FileStream
         Dim ReadTime As CSTAMP
@@ -280,7 +279,6 @@ Public Class frmImport
 
     Public Function SaveFileTxt(ByVal SaveToFileName As String, ByVal addend As Boolean, ByVal back As Boolean) As String
         gMsgStartIndex = 0
-        Dim arlData As ArrayList
         Dim file As System.IO.StreamWriter
         Dim stime As String = ""
 
@@ -311,7 +309,6 @@ Public Class frmImport
 
         End If
 
-        arlData = New ArrayList
         ' This returns before any file is opened.
         If gMsgTotalLen <= 0 Then
             Return "no data to save"
@@ -451,7 +448,6 @@ Public Class frmImport
 
     Public Function SaveFileCsv(ByVal SaveToFileName As String, ByVal addend As Boolean) As String
         gMsgStartIndex = 0
-        Dim arlData As ArrayList
         Dim file As System.IO.StreamWriter
         Dim stime As String = ""
 
@@ -474,7 +470,6 @@ Public Class frmImport
         End If
 
 
-        arlData = New ArrayList
         If gFileSingle = True Then
             file = New System.IO.StreamWriter(SaveToFileName, addend, System.Text.Encoding.GetEncoding("gb2312"))
         Else

@@ -83,7 +83,6 @@ Public Class frmSaveAs
         strWrite = strWrite & "Len" & Space(2)
         strWrite = strWrite & "Data"
         strWrite = strWrite & vbCrLf
-        Dim testOptimize As New ArrayList()
         ' Opened before the empty check, so when gMsgTotalLen is zero the target is still created
         ' or emptied, with no header.
         Dim sw As New System.IO.StreamWriter(SaveToFileName, False, System.Text.Encoding.GetEncoding("gb2312"))
@@ -172,7 +171,6 @@ Public Class frmSaveAs
         strWrite = strWrite & "D6" & ","
         strWrite = strWrite & "D7" & ","
         strWrite = strWrite & vbCrLf
-        Dim testOptimize As New ArrayList()
 
         Dim sw As New System.IO.StreamWriter(SaveToFileName, False, System.Text.Encoding.GetEncoding("gb2312"))
         If gMsgTotalLen > 0 Then
@@ -236,7 +234,6 @@ Public Class frmSaveAs
         strWrite = strWrite & "Len" & Space(2)
         strWrite = strWrite & "Data"
         strWrite = strWrite & vbCrLf
-        Dim testOptimize As New ArrayList()
         Dim sw As New System.IO.StreamWriter(SaveToFileName, False, System.Text.Encoding.GetEncoding("gb2312"))
         If gMsgTotalLen > 0 Then
             Dim i As Integer
