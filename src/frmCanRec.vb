@@ -121,7 +121,7 @@ Public Class frmCanRec
 
     Dim fileinfo(10) As String
     Public Sub GetFileInfos(ByVal path As String)
-        Dim mystr As String
+        Dim frameCount As String
         Dim Size As String
         Dim allPath As String
         Me.lvDirect.Items.Clear()
@@ -136,18 +136,18 @@ Public Class frmCanRec
             Size = Convert.ToString((fi.Length \ 1024)) + "KB"
             ' Frame count assumes 16 bytes per record. The "/" gives a Double, so 32768 bytes
             ' shows "2048", but 1000 bytes shows "62.5".
-            mystr = Convert.ToString((((fi.Length / 16))))
+            frameCount = Convert.ToString((((fi.Length / 16))))
 
             ' Column order is relied on by btnImport_Click: 0 name, 1 size, 2 full path, 3 frame
             ' count. The path and count columns are 1 pixel wide, so they stay hidden.
             fileinfo(0) = fi.Name
             fileinfo(1) = Size
             fileinfo(2) = allPath
-            fileinfo(3) = mystr
+            fileinfo(3) = frameCount
 
             If Size <> "0KB" Then
-                Dim mImage As New ListViewItem(fileinfo)
-                lvDirect.Items.Add(mImage)
+                Dim mItem As New ListViewItem(fileinfo)
+                lvDirect.Items.Add(mItem)
             End If
 
         Next
@@ -168,7 +168,7 @@ Public Class frmCanRec
     ''' Sets the save-dialog filter for the chosen format and records the format in frmImport. The
     ''' chosen path is stored only when the user confirms.
     ''' </summary>
-    Public Function WriteMsg(ByVal mType As String) As String
+    Public Function ChooseSaveFile(ByVal mType As String) As String
 
         Select Case mType
             Case "txt"
@@ -229,13 +229,13 @@ Public Class frmCanRec
 
         Next
         If rdbTXT.Checked Then
-            WriteMsg("txt")
+            ChooseSaveFile("txt")
         ElseIf rdbCSV.Checked Then
-            WriteMsg("csv")
+            ChooseSaveFile("csv")
         ElseIf rdbACS.Checked Then
-            WriteMsg("acs")
+            ChooseSaveFile("acs")
         ElseIf Me.rdbTXT_2.Checked Then
-            WriteMsg("txt_2")
+            ChooseSaveFile("txt_2")
         End If
 
         ' Cleared before the dialog runs; the Total line reads it afterwards.
@@ -314,13 +314,13 @@ Public Class frmCanRec
         ProgressBar1.Value() = 100
         labTotal.Text() = (gMsgEndIndex - gMsgStartIndex).ToString()
         If rdbTXT.Checked Then
-            WriteMsg("txt")
+            ChooseSaveFile("txt")
         ElseIf rdbCSV.Checked Then
-            WriteMsg("csv")
+            ChooseSaveFile("csv")
         ElseIf rdbACS.Checked Then
-            WriteMsg("acs")
+            ChooseSaveFile("acs")
         ElseIf Me.rdbTXT_2.Checked Then
-            WriteMsg("txt_2")
+            ChooseSaveFile("txt_2")
         End If
         frmSaveAs.sFileName = frmImport.sFileName
         frmSaveAs.fType = frmImport.fType
