@@ -280,31 +280,31 @@ Public Class frmImport
     Public Function SaveFileTxt(ByVal SaveToFileName As String, ByVal addend As Boolean, ByVal back As Boolean) As String
         gMsgStartIndex = 0
         Dim file As System.IO.StreamWriter
-        Dim stime As String = ""
+        Dim strWrite As String = ""
 
         ' The header row is written only when the file is created, not when appending.
         If addend = False Then
             fileLong = 0
             If back Then
-                stime += Space(10 - "index".Length) + "index"
-                stime += Space(15 - "time".Length) + "time"
-                stime += Space(15 - "name".Length) + "Name"
-                stime += Space(15 - "ID".Length) + "ID"
-                stime += Space(12 - "Type".Length) + "Type"
-                stime += Space(12 - "Format".Length) + "Format"
-                stime += Space(5 - "Len".Length) + "Len"
-                stime += Space(6) + "Data"
-                stime += vbCrLf
+                strWrite += Space(10 - "index".Length) + "index"
+                strWrite += Space(15 - "time".Length) + "time"
+                strWrite += Space(15 - "name".Length) + "Name"
+                strWrite += Space(15 - "ID".Length) + "ID"
+                strWrite += Space(12 - "Type".Length) + "Type"
+                strWrite += Space(12 - "Format".Length) + "Format"
+                strWrite += Space(5 - "Len".Length) + "Len"
+                strWrite += Space(6) + "Data"
+                strWrite += vbCrLf
             Else
-                stime += "Date Time" + Space(25 - "Date Time".Length)
-                stime += "Chanel" + Space(3)
-                stime += "ID(HEX)" + Space(3)
-                stime += "Type" + Space(1)
-                stime += "Format" + Space(1)
-                stime += "Len" + Space(2)
-                stime += "Data"
+                strWrite += "Date Time" + Space(25 - "Date Time".Length)
+                strWrite += "Chanel" + Space(3)
+                strWrite += "ID(HEX)" + Space(3)
+                strWrite += "Type" + Space(1)
+                strWrite += "Format" + Space(1)
+                strWrite += "Len" + Space(2)
+                strWrite += "Data"
 
-                stime += vbCrLf
+                strWrite += vbCrLf
             End If
 
         End If
@@ -329,7 +329,7 @@ Public Class frmImport
 
             Dim str = GetTime(gMsg(i).mTimeStamp)
             If back Then
-                stime += Space(10 - i.ToString("00000000").Length) + i.ToString("00000000")
+                strWrite += Space(10 - i.ToString("00000000").Length) + i.ToString("00000000")
                 Dim tmpStr As String = ""
 
                 ' The gap since the previous message, in tenths of a millisecond as GetTime reads
@@ -350,55 +350,55 @@ Public Class frmImport
                 oldTime.mSecond = gMsg(i).mTimeStamp.mSecond
                 oldTime.mMsecond = gMsg(i).mTimeStamp.mMsecond
 
-                stime += Space(20 - tmpStr.Length) + tmpStr
+                strWrite += Space(20 - tmpStr.Length) + tmpStr
 
-                stime += Space(15 - "REC".Length) + "REC"
-                stime += Space(15 - Hex(gMsg(i).id).Length) + Hex(gMsg(i).id)
+                strWrite += Space(15 - "REC".Length) + "REC"
+                strWrite += Space(15 - Hex(gMsg(i).id).Length) + Hex(gMsg(i).id)
 
                 If gMsg(i).fType = 0 Then
-                    stime += Space(12 - "DATA".Length) + "DATA"
+                    strWrite += Space(12 - "DATA".Length) + "DATA"
                 Else
-                    stime += Space(12 - "RTR".Length) + "RTR"
+                    strWrite += Space(12 - "RTR".Length) + "RTR"
                 End If
 
                 If gMsg(i).fFormat = 0 Then
-                    stime += Space(12 - "STANDARD".Length) + "STANDARD"
+                    strWrite += Space(12 - "STANDARD".Length) + "STANDARD"
                 Else
-                    stime += Space(12 - "EXTENDED".Length) + "EXTENDED"
+                    strWrite += Space(12 - "EXTENDED".Length) + "EXTENDED"
                 End If
 
-                stime += Space(5 - gMsg(i).len.ToString().Length) + gMsg(i).len.ToString()
+                strWrite += Space(5 - gMsg(i).len.ToString().Length) + gMsg(i).len.ToString()
                 Dim strTmp As String = ""
                 For j As Integer = 0 To 7
                     strTmp += String.Format("{0:X2} ", gMsg(i).data(j))
                 Next
 
-                stime += Space(6) + strTmp
-                stime += vbCrLf
+                strWrite += Space(6) + strTmp
+                strWrite += vbCrLf
             Else
 
-                stime += (str)
-                stime += Space(3) + gMsg(i).ch.ToString
+                strWrite += (str)
+                strWrite += Space(3) + gMsg(i).ch.ToString
 
-                stime += Space(11 - Hex(gMsg(i).id).Length) + Hex(gMsg(i).id)
+                strWrite += Space(11 - Hex(gMsg(i).id).Length) + Hex(gMsg(i).id)
 
-                stime += Space(4) + (gMsg(i).fType).ToString
-                stime += Space(5) & gMsg(i).fFormat.ToString
-                stime += Space(5) & gMsg(i).len.ToString
-                stime += Space(4)
+                strWrite += Space(4) + (gMsg(i).fType).ToString
+                strWrite += Space(5) & gMsg(i).fFormat.ToString
+                strWrite += Space(5) & gMsg(i).len.ToString
+                strWrite += Space(4)
                 For j As Integer = 0 To 7
-                    stime += String.Format("{0:X2} ", gMsg(i).data(j))
+                    strWrite += String.Format("{0:X2} ", gMsg(i).data(j))
                 Next
-                stime += vbCrLf
+                strWrite += vbCrLf
             End If
 
 
             ' Text builds up and is written only past 1000 characters. The split size counts
             ' characters, not encoded bytes, and is checked only here. A part can therefore run
             ' past the limit by one buffer.
-            If stime.Length > 1000 Then
+            If strWrite.Length > 1000 Then
                 If gFileSingle = False Then
-                    fileLong += stime.Length
+                    fileLong += strWrite.Length
 
                     ' gFileMax is in MiB. For example, 10 gives 10485760.
                     If fileLong >= gFileMax * 1024 * 1024 Then
@@ -413,8 +413,8 @@ Public Class frmImport
                         fileLong = 0
                     End If
                 End If
-                file.Write(stime)
-                stime = ""
+                file.Write(strWrite)
+                strWrite = ""
 
                 LabWrite.Text = CStr(((i - gMsgStartIndex) * 100 \ (gMsgEndIndex - gMsgStartIndex))) + "%"
 
@@ -429,7 +429,7 @@ Public Class frmImport
                 End If
             End If
 
-            ' On cancel, text still held in stime is not written.
+            ' On cancel, text still held in strWrite is not written.
             If pBreak Then
                 file.Close()
                 Return "Cancel"
@@ -440,7 +440,7 @@ Public Class frmImport
         LabWrite.Text = "100%"
         ProgressBarWrite.Value = 100
 
-        file.Write(stime)
+        file.Write(strWrite)
         file.Close()
 
         Return "Save As OK"
@@ -449,24 +449,24 @@ Public Class frmImport
     Public Function SaveFileCsv(ByVal SaveToFileName As String, ByVal addend As Boolean) As String
         gMsgStartIndex = 0
         Dim file As System.IO.StreamWriter
-        Dim stime As String = ""
+        Dim strWrite As String = ""
 
         If addend = False Then
-            stime += "Date Time,"
-            stime += "Chanel,"
-            stime += "ID(HEX),"
-            stime += "Type,"
-            stime += "Format" + Space(1) + ","
-            stime += "Len,"
-            stime += "D0,"
-            stime += "D1,"
-            stime += "D2,"
-            stime += "D3,"
-            stime += "D4,"
-            stime += "D5,"
-            stime += "D6,"
-            stime += "D7,"
-            stime += vbCrLf
+            strWrite += "Date Time,"
+            strWrite += "Chanel,"
+            strWrite += "ID(HEX),"
+            strWrite += "Type,"
+            strWrite += "Format" + Space(1) + ","
+            strWrite += "Len,"
+            strWrite += "D0,"
+            strWrite += "D1,"
+            strWrite += "D2,"
+            strWrite += "D3,"
+            strWrite += "D4,"
+            strWrite += "D5,"
+            strWrite += "D6,"
+            strWrite += "D7,"
+            strWrite += vbCrLf
         End If
 
 
@@ -486,25 +486,25 @@ Public Class frmImport
         For i As Integer = gMsgStartIndex To gMsgEndIndex - 1
 
             Dim str = GetTime(gMsg(i).mTimeStamp)
-            stime += (str) + ","
-            stime += gMsg(i).ch.ToString + ","
+            strWrite += (str) + ","
+            strWrite += gMsg(i).ch.ToString + ","
 
-            stime = stime + Hex(gMsg(i).id) + ","
+            strWrite = strWrite + Hex(gMsg(i).id) + ","
 
-            stime += (gMsg(i).fType).ToString + ","
-            stime += gMsg(i).fFormat.ToString + ","
-            stime += gMsg(i).len.ToString + ","
+            strWrite += (gMsg(i).fType).ToString + ","
+            strWrite += gMsg(i).fFormat.ToString + ","
+            strWrite += gMsg(i).len.ToString + ","
             ' These spaces go at the start of the D0 cell.
-            stime += Space(4)
+            strWrite += Space(4)
             For j As Integer = 0 To 7
                 ' Each data cell holds two hex digits and a trailing space.
-                stime += String.Format("{0:X2} ", gMsg(i).data(j)) + ","
+                strWrite += String.Format("{0:X2} ", gMsg(i).data(j)) + ","
             Next
-            stime += vbCrLf
+            strWrite += vbCrLf
 
-            If stime.Length > 1000 Then
+            If strWrite.Length > 1000 Then
                 If gFileSingle = False Then
-                    fileLong += stime.Length
+                    fileLong += strWrite.Length
 
                     If fileLong >= gFileMax * 1024 * 1024 Then
 
@@ -516,8 +516,8 @@ Public Class frmImport
                         fileLong = 0
                     End If
                 End If
-                file.Write(stime)
-                stime = ""
+                file.Write(strWrite)
+                strWrite = ""
 
                 LabWrite.Text = CStr(((i - gMsgStartIndex) * 100 \ (gMsgEndIndex - gMsgStartIndex))) + "%"
 
@@ -540,7 +540,7 @@ Public Class frmImport
         LabWrite.Text = "100%"
         ProgressBarWrite.Value = 100
 
-        file.Write(stime)
+        file.Write(strWrite)
         file.Close()
 
         Return "Save As OK"
